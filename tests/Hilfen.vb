@@ -1,5 +1,8 @@
 Option Explicit On
 
+' Mono's Windows Forms is not safe to use from several threads at once.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Paints and clicks the controls as the screen does, and reads back what they draw.
 ''' </summary>

@@ -3,7 +3,6 @@ Option Explicit On
 Public Class Hauptfenster
     <STAThread()> _
     Public Shared Sub Main()
-        Application.EnableVisualStyles()
         Application.Run(New Hauptfenster)
     End Sub
 

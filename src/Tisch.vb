@@ -137,6 +137,7 @@ Public Class Tisch
 
         ZahlRec.X = LeftStart + FeldW * 11
         e.DrawString("19-36", Font, SolidBr, ZahlRec, SFormat)
+        SolidBr.Dispose()
     End Sub
 
     ''' <summary>
@@ -426,5 +427,6 @@ Public Class Tisch
             e.Graphics.FillRectangle(OpaqueLes, extraFeld)
             e.Graphics.DrawRectangle(Pens.Black, extraFeld)
         End If
+        OpaqueLes.Dispose()
     End Sub
 End Class

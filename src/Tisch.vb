@@ -9,7 +9,7 @@ Public Class Tisch
 #End Region
 
 #Region "Membervariablen"
-    Private ChipPos((Konstanten.AnzahlSetzfelder)) As Rectangle
+    Private ChipPos(Konstanten.AnzahlSetzfelder) As Rectangle
 
     Private ExtraPos As Rectangle
 

@@ -145,7 +145,7 @@ Public Class Tisch
     ''' </summary>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub PaintGitteer(ByVal e As Graphics)
+    Private Sub PaintGitter(ByVal e As Graphics)
 
         For I As Integer = 0 To 3
             e.DrawLine(Pens.DimGray, LeftStart, I * FeldH + TopStart, LeftStart + 14 * FeldW, I * FeldH + TopStart)
@@ -416,7 +416,7 @@ Public Class Tisch
         ' ZahlRec, which PaintZahlen widens. Chips are painted after the labels so they cover
         ' them.
         CalcFeldBreite()
-        PaintGitteer(e.Graphics)
+        PaintGitter(e.Graphics)
         PaintZahlen(e.Graphics)
         PaintChips(e.Graphics)
 

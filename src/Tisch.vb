@@ -203,8 +203,8 @@ Public Class Tisch
         Dim Feld4 = ((TopStart + FeldH * 3) - FeldH / 2) + 2
 
         Dim Oben = TopStart + 2
-        Dim OBen2 = TopStart + FeldH + 2
-        Dim OBen3 = TopStart + FeldH * 2 + 2
+        Dim Oben2 = TopStart + FeldH + 2
+        Dim Oben3 = TopStart + FeldH * 2 + 2
         Dim Unten = TopStart + FeldH * 3 + 2
         Dim Unten2 = TopStart + FeldH * 4 + 2
 
@@ -260,10 +260,10 @@ Public Class Tisch
                 MarkRec.Y = Oben
             Case 86
                 MarkRec.X = LeftStart + FeldW / 2 + 4
-                MarkRec.Y = OBen2
+                MarkRec.Y = Oben2
             Case 85
                 MarkRec.X = LeftStart + FeldW / 2 + 4
-                MarkRec.Y = OBen3
+                MarkRec.Y = Oben3
             Case Is < 145
                 Dim von As Integer = welches - 88
                 Select Case von Mod 5
@@ -275,11 +275,11 @@ Public Class Tisch
                         von -= 1
                         vers = 0
                     Case 2
-                        MarkRec.Y = OBen3
+                        MarkRec.Y = Oben3
                         von -= 2
                         vers = FeldW / 2
                     Case 3
-                        MarkRec.Y = OBen2
+                        MarkRec.Y = Oben2
                         von -= 3
                         vers = FeldW / 2
                     Case 4
@@ -321,10 +321,10 @@ Public Class Tisch
                 MarkRec.X = LeftStart + 10 * FeldW + FeldW / 2 + 4
             ' 151 to 153 are in the rightmost column, bottom to top row.
             Case 151
-                MarkRec.Y = OBen3
+                MarkRec.Y = Oben3
                 MarkRec.X = LeftStart + 12 * FeldW + 4 + FeldW
             Case 152
-                MarkRec.Y = OBen2
+                MarkRec.Y = Oben2
                 MarkRec.X = LeftStart + 12 * FeldW + 4 + FeldW
             Case 153
                 MarkRec.Y = Oben
